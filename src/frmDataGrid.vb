@@ -26,7 +26,7 @@ Public Class frmDataGrid
 #Region " DataGrid Stuff"
 
 #Region " DataGrid.MouseDown "
-    Private Sub DataGrid1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataGrid1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGrid1.MouseDown
 
         ' Create an instance of the DataGrid.
         Dim myGrid As DataGrid = CType(sender, DataGrid)
@@ -745,7 +745,7 @@ Public Class frmDataGrid
             ' Gives the enum member name, for example "Change" or "Add".
             Dim action As String = System.Enum.GetName(args.Action.GetType(), args.Action)
 
-            Console.WriteLine("    RowChanged: Action = " + action + ", CustID = " + args.Row("CustID").ToString())
+            Console.WriteLine("    RowChanged: Action = " + action + ", ID = " + args.Row("ID").ToString())
         End If
     End Sub
 
@@ -1029,7 +1029,8 @@ Public Class frmDataGrid
     End Sub
 
     Private Sub cmdDeleteRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteRow.Click
-
+        ' Marks the current row Deleted: Accept Edits reports it, Undo Edits brings it back.
+        CType(Me.BindingContext(DataGrid1.DataSource, DataGrid1.DataMember).Current, DataRowView).Delete()
     End Sub
 
 #End Region
