@@ -783,6 +783,13 @@ Public Class frmDataGrid
         ' Paired with frmDataGrid_Disposed, which calls SubForm and clears the same reference.
         ModuleMain.AddForm()
         ModuleMain.frmDataGridRef = Me
+        ' Mono's DataGrid throws when it loses the focus while bound to nothing, so it takes none
+        ' until a button binds it.
+        DataGrid1.Enabled = False
+    End Sub
+
+    Private Sub DataGrid1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.DataSourceChanged
+        DataGrid1.Enabled = True
     End Sub
 
     Private Sub frmDataGrid_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Disposed

@@ -3,13 +3,13 @@
 Public Class SQLiteCommand
     Implements IDisposable
 
-    Private ReadOnly Inner As SqliteCommand
+    Private ReadOnly Inner As Mono.Data.Sqlite.SqliteCommand
 
     Public Sub New()
-        Me.New(New SqliteCommand())
+        Me.New(New Mono.Data.Sqlite.SqliteCommand())
     End Sub
 
-    Friend Sub New(ByVal command As SqliteCommand)
+    Friend Sub New(ByVal command As Mono.Data.Sqlite.SqliteCommand)
         Inner = command
     End Sub
 
@@ -33,7 +33,7 @@ Public Class SQLiteCommand
     Public Sub CreateAndAddUnnamedParameters()
         Inner.Parameters.Clear()
         For Each c As Char In Inner.CommandText
-            If c = "?"c Then Inner.Parameters.Add(New SqliteParameter())
+            If c = "?"c Then Inner.Parameters.Add(New Mono.Data.Sqlite.SqliteParameter())
         Next
     End Sub
 
@@ -50,7 +50,7 @@ Public Class SQLiteCommand
     End Function
 
     Public Function ExecuteReader() As IDataReader
-        Return New SQLiteDataReader(DirectCast(Inner.ExecuteReader(), SqliteDataReader))
+        Return New SQLiteDataReader(DirectCast(Inner.ExecuteReader(), Mono.Data.Sqlite.SqliteDataReader))
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -3,7 +3,7 @@
 Public Class SQLiteConnection
     Implements IDisposable
 
-    Private ReadOnly Inner As New SqliteConnection()
+    Private ReadOnly Inner As New Mono.Data.Sqlite.SqliteConnection()
 
     Public Property ConnectionString() As String
         Get

@@ -3,9 +3,9 @@
 Public Class SQLiteDataReader
     Implements IDataReader
 
-    Private ReadOnly Inner As SqliteDataReader
+    Private ReadOnly Inner As Mono.Data.Sqlite.SqliteDataReader
 
-    Friend Sub New(ByVal reader As SqliteDataReader)
+    Friend Sub New(ByVal reader As Mono.Data.Sqlite.SqliteDataReader)
         Inner = reader
     End Sub
 
