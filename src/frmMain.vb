@@ -610,7 +610,6 @@ Public Class frmMain
             ' ShowDialog blocks until the grid form closes. A form shown modally is not disposed
             ' when closed, so Dispose is called here.
             DataGridForm.ShowDialog()
-            DataGridForm.Close()
             DataGridForm.Dispose()
         Catch ex As Exception
 

@@ -28,7 +28,7 @@ Namespace ExceptionHandler
         Private Shared Sub ShowAndExit(ByVal ex As Exception)
             MessageBox.Show("An unexpected error occurred and the program cannot go on." & Environment.NewLine & Environment.NewLine _
                 & ex.GetType().FullName & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Stop)
-            Application.Exit()
+            Environment.Exit(1)
         End Sub
 
     End Class

@@ -1,0 +1,11 @@
+''' <summary>
+''' A new DatabaseHub.db, written by the program itself in the current folder (the tests' own).
+''' </summary>
+Friend Module Database
+
+    Public Sub Fresh()
+        IO.File.Delete("DatabaseHub.db")
+        Tables.CreateDatabaseHub()
+    End Sub
+
+End Module

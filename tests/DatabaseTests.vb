@@ -1,0 +1,38 @@
+''' <summary>
+''' The database jobs, through Tables as the program joins it: the database lies beside the exe.
+''' </summary>
+Public Class DatabaseTests
+
+    <Fact>
+    Public Sub CreateDBWritesTheTablesAndASecondClickShowsTheError()
+        IO.File.Delete("DatabaseHub.db")
+        Using grid As New frmDataGrid
+            grid.Show()
+            Assert.Empty(Dialogs.Answer(Sub() grid.cmdCreateDB.PerformClick()))
+
+            Dim ilecs() As String = Nothing
+            Tables.GetILECs(ilecs)
+            Assert.Equal(13, ilecs.Length)
+            Assert.Equal("1~BELLSOUTH", ilecs(0))
+            Assert.Equal("13~Red River", ilecs(12))
+
+            ' The tables exist now, TaskStatus first.
+            Dim failure As Exception = Nothing
+            Dim shown = Dialogs.Answer(Sub() failure = Record.Exception(Sub() grid.cmdCreateDB.PerformClick()))
+            Assert.IsType(Of Exceptions.JCException)(failure)
+            Assert.Contains("An Unexpected Error Occurred Creating The SQLite Database!", Assert.Single(shown))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CreateDataSetWithSQLHoldsTheFiveTasksInIDOrder()
+        Database.Fresh()
+        Dim table As DataTable = Tables.CreateTableMemoryObjectNoPK()
+        Dim tasks As DataSet = Tables.CreateDSFromSQL(table)
+        Assert.Same(table, tasks.Tables.Cast(Of DataTable)().Single())
+        Assert.Equal({3L, 4L, 5L, 6L, 7L}, table.Rows.Cast(Of DataRow)().Select(Function(row) CLng(row("ID"))).ToArray())
+        Assert.Equal({5L, 2L, 1L, 1, 0, 3, "AddBSDABResaleLocalUsage", "Add Local Usage Charges"}, table.Rows(2).ItemArray)
+        Assert.Equal(DataRowState.Unchanged, table.Rows(2).RowState)
+    End Sub
+
+End Class
