@@ -8,6 +8,9 @@ Public Class DatabaseTests
         IO.File.Delete("DatabaseHub.db")
         Using grid As New frmDataGrid
             grid.Show()
+            ' Going from the grid to the button, as a click does, while nothing is bound yet.
+            grid.DataGrid1.Focus()
+            grid.cmdCreateDB.Focus()
             Assert.Empty(Dialogs.Answer(Sub() grid.cmdCreateDB.PerformClick()))
 
             Dim ilecs() As String = Nothing

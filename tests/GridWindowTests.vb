@@ -170,10 +170,18 @@ Public Class GridWindowTests
     End Sub
 
     <Fact>
-    Public Sub ClickingACellFillsTheLabelsAndTheIDColumnSelectsTheRow()
+    Public Sub ClickingACellPrintsTheHitFillsTheLabelsAndTheIDColumnSelectsTheRow()
         Loaded(AddressOf LoadTable, _
             Sub(window)
-                ClickCell(window, 1, 6)
+                Dim console As New IO.StringWriter
+                Dim out As IO.TextWriter = System.Console.Out
+                System.Console.SetOut(console)
+                Try
+                    ClickCell(window, 1, 6)
+                Finally
+                    System.Console.SetOut(out)
+                End Try
+                Assert.Contains("You clicked cell at row 1, col 6", console.ToString())
                 Assert.Equal("Task", window.lblCellClicked.Text)
                 Assert.Equal("1", window.lblRowClicked.Text)
                 Assert.Equal("AddBSDABResaleOCCInfo", window.lblValue.Text)

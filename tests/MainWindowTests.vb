@@ -95,9 +95,13 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub DataGridsOpensTheGridWindowAsADialog()
+        Dim windows As Reflection.FieldInfo = GetType(ModuleMain).GetField("_NbrForms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim before As Integer = CInt(windows.GetValue(Nothing))
         Dim shown As List(Of String) = Nothing
         Dialogs.OnNewThread(Sub() shown = Click(Function(main) main.cmdDataDrids))
         Assert.Equal({"frmDataGrid"}, shown.Select(Function(text) text.Substring(text.IndexOf("|") + 1)).ToArray())
+        ' Each window counted itself out once: the program ends only when its last one closes.
+        Assert.Equal(before, CInt(windows.GetValue(Nothing)))
     End Sub
 
     ''' <summary>
