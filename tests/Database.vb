@@ -5,7 +5,7 @@ Friend Module Database
 
     Public Sub Fresh()
         IO.File.Delete("DatabaseHub.db")
-        Tables.CreateDatabaseHub()
+        Assert.Empty(Dialogs.Answer(AddressOf Tables.CreateDatabaseHub))
     End Sub
 
 End Module

@@ -14,7 +14,7 @@ Public Class DatabaseTests
             Assert.Empty(Dialogs.Answer(Sub() grid.cmdCreateDB.PerformClick()))
 
             Dim ilecs() As String = Nothing
-            Tables.GetILECs(ilecs)
+            Assert.Empty(Dialogs.Answer(Sub() Tables.GetILECs(ilecs)))
             Assert.Equal(13, ilecs.Length)
             Assert.Equal("1~BELLSOUTH", ilecs(0))
             Assert.Equal("13~Red River", ilecs(12))
@@ -31,7 +31,8 @@ Public Class DatabaseTests
     Public Sub CreateDataSetWithSQLHoldsTheFiveTasksInIDOrder()
         Database.Fresh()
         Dim table As DataTable = Tables.CreateTableMemoryObjectNoPK()
-        Dim tasks As DataSet = Tables.CreateDSFromSQL(table)
+        Dim tasks As DataSet = Nothing
+        Assert.Empty(Dialogs.Answer(Sub() tasks = Tables.CreateDSFromSQL(table)))
         Assert.Same(table, tasks.Tables.Cast(Of DataTable)().Single())
         Assert.Equal({3L, 4L, 5L, 6L, 7L}, table.Rows.Cast(Of DataRow)().Select(Function(row) CLng(row("ID"))).ToArray())
         Assert.Equal({5L, 2L, 1L, 1, 0, 3, "AddBSDABResaleLocalUsage", "Add Local Usage Charges"}, table.Rows(2).ItemArray)

@@ -13,7 +13,7 @@ Public Class GridWindowTests
         Database.Fresh()
         Using window As New frmDataGrid
             window.Show()
-            load(window).PerformClick()
+            Assert.Empty(Dialogs.Answer(Sub() load(window).PerformClick()))
             check(window)
         End Using
     End Sub
@@ -46,6 +46,21 @@ Public Class GridWindowTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' What the action writes to the console.
+    ''' </summary>
+    Private Shared Function Printed(ByVal action As Action) As String
+        Dim console As New IO.StringWriter
+        Dim out As IO.TextWriter = System.Console.Out
+        System.Console.SetOut(console)
+        Try
+            action()
+        Finally
+            System.Console.SetOut(out)
+        End Try
+        Return console.ToString()
+    End Function
+
     <Fact>
     Public Sub AttachDataTableShowsTheTasksReadOnly()
         Loaded(Function(window) window.cmdAttachTable1, _
@@ -63,7 +78,7 @@ Public Class GridWindowTests
             Sub(window)
                 window.cmdNext.PerformClick()
                 Assert.Equal("1", window.lblRowClicked.Text)
-                window.cmdCurrencyMangr1.PerformClick()
+                Assert.Empty(Dialogs.Answer(Sub() window.cmdCurrencyMangr1.PerformClick()))
                 Assert.Equal(170, Style(window, "Task").Width)
                 window.cmdLast.PerformClick()
                 Assert.Equal("4", window.lblRowClicked.Text)
@@ -126,7 +141,8 @@ Public Class GridWindowTests
                 window.cmdEdit.PerformClick()
                 Assert.Equal("New Value", Table(window).Rows(2)("Task"))
                 ' TaskOrder is edited with the up-down, which keeps the value set on the row.
-                window.DataGrid1.CurrentCell = New DataGridCell(1, 5)
+                ' Leaving the row ends its edit, which the window prints with the row's key.
+                Assert.Contains("RowChanged: Action = Change, ID = 5", Printed(Sub() window.DataGrid1.CurrentCell = New DataGridCell(1, 5)))
                 window.cmdEdit.PerformClick()
                 Assert.Equal(9, Table(window).Rows(1)("TaskOrder"))
 
@@ -162,7 +178,7 @@ Public Class GridWindowTests
                 window.CmdCancel.PerformClick()
                 Assert.Equal(5, Rows(window).Count)
 
-                window.cmdLoadDGrid1.PerformClick()
+                Assert.Empty(Dialogs.Answer(Sub() window.cmdLoadDGrid1.PerformClick()))
                 window.cmdDeleteRow.PerformClick()
                 Assert.Equal(4, Rows(window).Count)
                 Assert.Equal(DataRowState.Deleted, Table(window).Select("ID = 3", "", DataViewRowState.Deleted).Single().RowState)
@@ -173,15 +189,7 @@ Public Class GridWindowTests
     Public Sub ClickingACellPrintsTheHitFillsTheLabelsAndTheIDColumnSelectsTheRow()
         Loaded(AddressOf LoadTable, _
             Sub(window)
-                Dim console As New IO.StringWriter
-                Dim out As IO.TextWriter = System.Console.Out
-                System.Console.SetOut(console)
-                Try
-                    ClickCell(window, 1, 6)
-                Finally
-                    System.Console.SetOut(out)
-                End Try
-                Assert.Contains("You clicked cell at row 1, col 6", console.ToString())
+                Assert.Contains("You clicked cell at row 1, col 6", Printed(Sub() ClickCell(window, 1, 6)))
                 Assert.Equal("Task", window.lblCellClicked.Text)
                 Assert.Equal("1", window.lblRowClicked.Text)
                 Assert.Equal("AddBSDABResaleOCCInfo", window.lblValue.Text)

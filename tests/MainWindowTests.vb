@@ -86,7 +86,7 @@ Public Class MainWindowTests
     Public Sub CreateDataTableWithSQLFillsTheTableThenSaysSo()
         Database.Fresh()
         Dim table As DataTable = Tables.CreateTableMemoryObjectNoPK()
-        Tables.AddDataToDTableFromSQL(table)
+        Assert.Empty(Dialogs.Answer(Sub() Tables.AddDataToDTableFromSQL(table)))
         Assert.Equal(5, table.Rows.Count)
         Assert.Equal("Add Directory Assistance Charges", table.Select("ID = 7")(0)("Descr"))
 
