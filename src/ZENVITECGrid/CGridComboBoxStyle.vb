@@ -9,11 +9,8 @@ Namespace ZENVITECGrid
 
         Public Sub New(ByVal mappingName As String, ByVal width As Integer, ByVal alignment As HorizontalAlignment, _
                 ByVal headerText As String, ByVal nullText As String, ByVal items() As String, ByVal dropDownStyle As ComboBoxStyle)
-            MyBase.New(New ComboBox)
-            Me.MappingName = mappingName
-            Me.Width = width
+            MyBase.New(New ComboBox, mappingName, width, headerText)
             Me.Alignment = alignment
-            Me.HeaderText = headerText
             Me.NullText = nullText
             Combo.DropDownStyle = dropDownStyle
             Combo.Items.AddRange(items)

@@ -12,9 +12,12 @@ Namespace ZENVITECGrid
         Private EditRow As Integer = -1
         Private LoadedValue As Object
 
-        Protected Sub New(ByVal editControl As Control)
+        Protected Sub New(ByVal editControl As Control, ByVal mappingName As String, ByVal width As Integer, ByVal headerText As String)
             Me.EditControl = editControl
             editControl.Visible = False
+            Me.MappingName = mappingName
+            Me.Width = width
+            Me.HeaderText = headerText
         End Sub
 
         ''' <summary>

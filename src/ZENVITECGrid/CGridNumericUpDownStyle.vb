@@ -10,10 +10,7 @@ Namespace ZENVITECGrid
         Public Sub New(ByVal mappingName As String, ByVal width As Integer, ByVal headerText As String, _
                 ByVal minimum As Decimal, ByVal maximum As Decimal, ByVal value As Decimal, ByVal increment As Decimal, _
                 ByVal upDownAlign As LeftRightAlignment, ByVal decimalPlaces As Integer, ByVal format As String)
-            MyBase.New(New NumericUpDown)
-            Me.MappingName = mappingName
-            Me.Width = width
-            Me.HeaderText = headerText
+            MyBase.New(New NumericUpDown, mappingName, width, headerText)
             Me.Format = format
             UpDown.Minimum = minimum
             UpDown.Maximum = maximum
