@@ -67,8 +67,8 @@ Public Class MainWindowTests
     <Fact>
     Public Sub LoadDataRowShowsTheLoadedRow()
         Dim shown = Click(Function(main) main.cmdLoadDataRow)
-        Assert.Equal(2, shown.Count)
-        Assert.All(shown, Sub(text) Assert.Equal("|This Row Contains - 3 ~ 1 ~ 1 ~ 3 ~ 0 ~ 4 ~ AddBSDABResaleLocalUsage ~ Add Local Usage Charges ~ ", Texts({text})(0)))
+        Dim loaded As String = "|This Row Contains - 3 ~ 1 ~ 1 ~ 3 ~ 0 ~ 4 ~ AddBSDABResaleLocalUsage ~ Add Local Usage Charges ~ "
+        Assert.Equal({loaded, loaded}, Texts(shown))
     End Sub
 
     <Fact>
