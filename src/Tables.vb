@@ -265,8 +265,10 @@ Module Tables
 
         Finally
 
-            rd.Close()
-            rd.Dispose()
+            If Not rd Is Nothing Then
+                rd.Close()
+                rd.Dispose()
+            End If
             cmd.Dispose()
             conn.Close()
             conn.Dispose()
@@ -349,8 +351,10 @@ Module Tables
             Throw New JCException
         Finally
 
-            rd.Close()
-            rd.Dispose()
+            If Not rd Is Nothing Then
+                rd.Close()
+                rd.Dispose()
+            End If
             cmd.Dispose()
             conn.Close()
             conn.Dispose()
@@ -397,8 +401,10 @@ Module Tables
             Throw New JCException
         Finally
 
-            rd.Close()
-            rd.Dispose()
+            If Not rd Is Nothing Then
+                rd.Close()
+                rd.Dispose()
+            End If
             cmd.Dispose()
             conn.Close()
             conn.Dispose()

@@ -94,6 +94,25 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub DataSetAndDataTableWithSQLBeforeCreateDBShowTheirErrorsAndGoOn()
+        ' As on a new start: no database, and the module's reader never opened.
+        IO.File.Delete("DatabaseHub.db")
+        GetType(Tables).GetField("rd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
+        Using main As New frmMain
+            main.Show()
+            Dim shown = Dialogs.Answer(Sub() main.cmdDSFromSQL.PerformClick())
+            Assert.Contains("An Unexpected Error Occurred Creating A DataSet From SQLite Database!", Assert.Single(shown))
+            Assert.Equal("Do Any Display And Form Setting Needed For User Here.", main.lblStatus.Text)
+
+            shown = Dialogs.Answer(Sub() main.cmdCreateDTFromSQL.PerformClick())
+            Assert.Equal(2, shown.Count)
+            Assert.Contains("An Unexpected Error Occurred Adding DQLite Data To Data Table!", shown(0))
+            Assert.Contains("An Unexpected Error Occurred Creating The Data Table From SQLite Database!", shown(1))
+        End Using
+        Database.Fresh()
+    End Sub
+
+    <Fact>
     Public Sub DataGridsOpensTheGridWindowAsADialog()
         Dim windows As Reflection.FieldInfo = GetType(ModuleMain).GetField("_NbrForms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         Dim before As Integer = CInt(windows.GetValue(Nothing))
