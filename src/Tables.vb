@@ -284,6 +284,7 @@ Module Tables
     Public Function AddDataToDTableFromSQL(ByRef DTbl As DataTable)
         ' PURPOSE: Pre-Load All Data Rows To DataTable
 
+        Dim ThisSub As String = "AddDataToDTableFromSQL"
         Dim dcol As DataColumn
         Dim drow As DataRow
         Dim InternalDataSet As New DataSet ' All settings come from reading SQLite DB
@@ -345,7 +346,7 @@ Module Tables
             HandledExceptionManager.ShowDialog("An Unexpected Error Occurred Adding DQLite Data To Data Table!", _
                                 "The Application Cannot Continue.", _
                                 ContactTechSupport, _
-                                "ThisModule & ThisSub", MessageBoxButtons.OK, _
+                                ThisModule & ThisSub & System.Environment.NewLine, MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error, _
                                 HandledExceptionManager.UserErrorDefaultButton.Default)
             Throw New JCException
@@ -369,6 +370,7 @@ Module Tables
     Public Sub GetILECs(ByRef ILECs() As String)
         ' PURPOSE: Get ILEC Information For ComboBox
 
+        Dim ThisSub As String = "GetILECs"
         Try
             conn.ConnectionString = "Data Source=" & DBName & ";New=False;Version=3"
             conn.Open()
@@ -395,7 +397,7 @@ Module Tables
             HandledExceptionManager.ShowDialog("An Unexpected Error Occurred Getting The ILECs Information From SQLite Database!", _
                                 "The Application Cannot Continue.", _
                                 ContactTechSupport, _
-                                "ThisModule & ThisSub", MessageBoxButtons.OK, _
+                                ThisModule & ThisSub & System.Environment.NewLine, MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error, _
                                 HandledExceptionManager.UserErrorDefaultButton.Default)
             Throw New JCException
@@ -414,26 +416,25 @@ Module Tables
 
     ''' <summary>
     ''' Creates TaskStatus, BillTasks and ilecs, then seeds 5 task rows and 13 carrier rows.
-    ''' New=True creates the file. The readers open DBName in the executable folder, but this
-    ''' relative name resolves against the current directory. Run this with the current directory
-    ''' set to that folder.
+    ''' New=True creates the file at DBName, in the executable folder where the readers open it.
     ''' </summary>
     Public Sub CreateDatabaseHub()
         ' PURPOSE: Create Initial SQLite Databases And Load With Data
 
+        Dim ThisSub As String = "CreateDatabaseHub"
         Try
 
-            conn.ConnectionString = "Data Source=DatabaseHub.db;New=True;Version=3"
+            conn.ConnectionString = "Data Source=" & DBName & ";New=True;Version=3"
             conn.Open()
             cmd = conn.CreateCommand
             ' There is no IF NOT EXISTS, so running this against a file that already has these
             ' tables fails and raises the error dialog.
             cmd.CommandText = "CREATE TABLE TaskStatus (ID int default 0 not null, TaskID int default 0 not null, " _
-                              & "ClientStarted DateTime default "" not null, " _
-                              & "ClientFinished DateTime default "" not null, " _
+                              & "ClientStarted DateTime default '' not null, " _
+                              & "ClientFinished DateTime default '' not null, " _
                               & "SentToServer int default 0 not null, " _
-                              & "ServerStarted DateTime default "" not null, " _
-                              & "ServerFinished DateTime default "" not null)"
+                              & "ServerStarted DateTime default '' not null, " _
+                              & "ServerFinished DateTime default '' not null)"
             cmd.ExecuteNonQuery()
 
             cmd.CommandText = "CREATE TABLE BillTasks (id int default 0 not null, " _
@@ -538,7 +539,7 @@ Module Tables
             HandledExceptionManager.ShowDialog("An Unexpected Error Occurred Creating The SQLite Database!", _
                                 "The Application Cannot Continue.", _
                                 ContactTechSupport, _
-                                "ThisModule & ThisSub", MessageBoxButtons.OK, _
+                                ThisModule & ThisSub & System.Environment.NewLine, MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error, _
                                 HandledExceptionManager.UserErrorDefaultButton.Default)
             Throw New JCException

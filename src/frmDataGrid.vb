@@ -64,8 +64,6 @@ Public Class frmDataGrid
 
 #Region " Edit Clicked DataGrid Cell "
     Private Sub EditGrid()
-        ' This local hides the form's DTbl field within this method.
-        Dim DTbl As DataTable
         Dim DR As DataRow
         Dim CS As DataGridColumnStyle
         Dim ColNum As Integer
@@ -82,11 +80,8 @@ Public Class frmDataGrid
 
         'Edit If we can
         If DataGrid1.BeginEdit(CS, RowNum) Then
-            'Set Row and Table
-            DTbl = CType(DataGrid1.DataSource, DataTable)
-            ' The grid row number is used directly as a table row index. This requires DataSource
-            ' to be a DataTable shown in table order; a DataView source fails the CType above.
-            DR = DTbl.Rows(RowNum)
+            'Set Row: the grid's current row, of a DataTable or a DataView, in the order shown
+            DR = CType(Me.BindingContext(DataGrid1.DataSource, DataGrid1.DataMember).Current, DataRowView).Row
 
             ' The row is left in edit mode here. CmdSave_Click can later find its Proposed
             ' version, and RejectChanges or AcceptChanges ends it.
@@ -636,7 +631,7 @@ Public Class frmDataGrid
                         ' whose edit was already ended skips this check.
                         If .HasVersion(DataRowVersion.Proposed) Then
                             'Check if the data did really receive a change
-                            If .Item(1, DataRowVersion.Current) Is .Item(1, DataRowVersion.Proposed) Then
+                            If .Item(1, DataRowVersion.Current).Equals(.Item(1, DataRowVersion.Proposed)) Then
 
                                 'It didn't really receive a change, So end edits, but don't commit or end the count
                                 .CancelEdit()
@@ -860,6 +855,7 @@ Public Class frmDataGrid
         Dim intCount As Integer
 
         Call Tables.GetILECs(ILECs)
+        cboILECs.Items.Clear()
 
         ' Each entry must have at least two characters, because Chars(1) and Remove are applied to
         ' every one.
@@ -974,6 +970,7 @@ Public Class frmDataGrid
         Dim intCount As Integer
 
         Call Tables.GetILECs(ILECs)
+        cboILECs.Items.Clear()
 
         ' Each entry must have at least two characters, because Chars(1) and Remove are applied to
         ' every one.

@@ -357,9 +357,8 @@ Public Class frmMain
             Call DisplayRowData()
             ' Moves the loaded row from Added to Unchanged.
             DTbl.AcceptChanges()
-            ' Only one row has been loaded into the new table, so this block runs only if
-            ' CreateTableMemoryObjectNoPK returns a table that already holds rows.
-            If DTbl.Rows.Count > 1 Then
+            ' With the first row loaded, a second row is loaded after it.
+            If DTbl.Rows.Count > 0 Then
                 BSIDNum = 2
                 ResaleNum = 1
                 UNEPNum = 1
@@ -604,7 +603,6 @@ Public Class frmMain
 
     'Displays the information using Data Grids.
     Private Sub cmdDataDrids_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDataDrids.Click
-        ' Any exception in this handler is swallowed without a message.
         Try
             Dim DataGridForm As New frmDataGrid
             ' ShowDialog blocks until the grid form closes. A form shown modally is not disposed
@@ -612,6 +610,9 @@ Public Class frmMain
             DataGridForm.ShowDialog()
             DataGridForm.Dispose()
         Catch ex As Exception
+            HandledExceptionManager.ShowDialog("An Unexpected Error Occurred Displaying The Data Grids!", _
+                  "The Data Grids Cannot Be Displayed.", "Please Contact Tech Support", "Tech Support Phone Numbers", _
+                  MessageBoxButtons.OK, MessageBoxIcon.Error, HandledExceptionManager.UserErrorDefaultButton.Default)
 
         Finally
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' A new DatabaseHub.db, written by the program itself in the current folder (the tests' own).
+''' A new DatabaseHub.db, written by the program itself beside the exe, the tests' current folder.
 ''' </summary>
 Friend Module Database
 

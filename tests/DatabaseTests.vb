@@ -11,13 +11,27 @@ Public Class DatabaseTests
             ' Going from the grid to the button, as a click does, while nothing is bound yet.
             grid.DataGrid1.Focus()
             grid.cmdCreateDB.Focus()
-            Assert.Empty(Dialogs.Answer(Sub() grid.cmdCreateDB.PerformClick()))
+            ' Started from another folder, the program still writes the database beside the exe.
+            Dim folder As String = Environment.CurrentDirectory
+            Environment.CurrentDirectory = IO.Path.GetTempPath()
+            Try
+                Assert.Empty(Dialogs.Answer(Sub() grid.cmdCreateDB.PerformClick()))
+            Finally
+                Environment.CurrentDirectory = folder
+            End Try
 
             Dim ilecs() As String = Nothing
             Assert.Empty(Dialogs.Answer(Sub() Tables.GetILECs(ilecs)))
             Assert.Equal(13, ilecs.Length)
             Assert.Equal("1~BELLSOUTH", ilecs(0))
             Assert.Equal("13~Red River", ilecs(12))
+            Using connection As New Finisar.SQLite.SQLiteConnection
+                connection.ConnectionString = "Data Source=DatabaseHub.db;New=False;Version=3"
+                connection.Open()
+                Dim command As Finisar.SQLite.SQLiteCommand = connection.CreateCommand()
+                command.CommandText = "SELECT ClientStarted, ClientFinished, SentToServer, ServerStarted, ServerFinished FROM TaskStatus"
+                command.ExecuteReader().Close()
+            End Using
 
             ' The tables exist now, TaskStatus first.
             Dim failure As Exception = Nothing

@@ -152,6 +152,16 @@ Public Class GridWindowTests
                 window.CmdCancel.PerformClick()
                 Assert.Equal("AddBSDABResaleLocalUsage", Table(window).Rows(2)("Task"))
                 Assert.Equal(2, Table(window).Rows(1)("TaskOrder"))
+
+                ' The grid's row, not the table's: after a delete, and over the view.
+                window.cmdDeleteRow.PerformClick()
+                window.DataGrid1.CurrentCell = New DataGridCell(2, 6)
+                window.cmdEdit.PerformClick()
+                Assert.Equal("New Value", Table(window).Rows(3)("Task"))
+                Assert.Empty(Dialogs.Answer(Sub() window.cmdLoadDGrid1.PerformClick()))
+                window.DataGrid1.CurrentCell = New DataGridCell(2, 6)
+                window.cmdEdit.PerformClick()
+                Assert.Equal("New Value", Table(window).Select("ID = 5").Single()("Task"))
             End Sub)
     End Sub
 

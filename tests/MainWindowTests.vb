@@ -65,10 +65,11 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub LoadDataRowShowsTheLoadedRow()
+    Public Sub LoadDataRowShowsTheLoadedRows()
         Dim shown = Click(Function(main) main.cmdLoadDataRow)
         Dim loaded As String = "|This Row Contains - 3 ~ 1 ~ 1 ~ 3 ~ 0 ~ 4 ~ AddBSDABResaleLocalUsage ~ Add Local Usage Charges ~ "
-        Assert.Equal({loaded, loaded}, Texts(shown))
+        Dim second As String = "|This Row Contains - 2 ~ 1 ~ 1 ~ 1 ~ 0 ~ 5 ~ AddBSDABResaleOCCInfo ~ Add All Other Charges And Credits ~ "
+        Assert.Equal({loaded, loaded, second}, Texts(shown))
     End Sub
 
     <Fact>
@@ -109,6 +110,11 @@ Public Class MainWindowTests
             Assert.Contains("An Unexpected Error Occurred Adding DQLite Data To Data Table!", shown(0))
             Assert.Contains("An Unexpected Error Occurred Creating The Data Table From SQLite Database!", shown(1))
         End Using
+        Dim ilecs() As String = Nothing
+        Dim failure As Exception = Nothing
+        Dim listed = Dialogs.Answer(Sub() failure = Record.Exception(Sub() Tables.GetILECs(ilecs)))
+        Assert.IsType(Of Exceptions.JCException)(failure)
+        Assert.Contains("An Unexpected Error Occurred Getting The ILECs Information From SQLite Database!", Assert.Single(listed))
         Database.Fresh()
     End Sub
 
