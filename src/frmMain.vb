@@ -325,12 +325,12 @@ Public Class frmMain
     End Sub
 
     Private Sub cmdLoadDataRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLoadDataRow.Click
-        Dim BSIDNum As Integer = 3
-        Dim ResaleNum As Integer = 1
-        Dim UNEPNum As Integer = 1
-        Dim TaskOrderNum As Integer = 3
-        Dim UNEDibNum As Integer = 0
-        Dim TaskNum As Integer = 4
+        Dim IDNum As Integer = 3
+        Dim ClecIDNum As Integer = 1
+        Dim IlecIDNum As Integer = 1
+        Dim ResaleNum As Integer = 3
+        Dim UNEPNum As Integer = 0
+        Dim TaskOrderNum As Integer = 4
         Dim RTask As String = "AddBSDABResaleLocalUsage"
         Dim RDesc As String = "Add Local Usage Charges"
 
@@ -350,7 +350,7 @@ Public Class frmMain
             DTbl.BeginLoadData()
             ' Values go to columns by position, eight for eight. Passing False leaves the row
             ' Added. With no primary key nothing can be matched, so LoadDataRow appends a new row.
-            DRow = DTbl.LoadDataRow(New Object() {BSIDNum, ResaleNum, UNEPNum, TaskOrderNum, UNEDibNum, TaskNum, RTask, RDesc}, False)
+            DRow = DTbl.LoadDataRow(New Object() {IDNum, ClecIDNum, IlecIDNum, ResaleNum, UNEPNum, TaskOrderNum, RTask, RDesc}, False)
             ' Notifications, index upkeep and constraint checks that BeginLoadData suspended
             ' resume here. Any constraint violation surfaces at this call.
             DTbl.EndLoadData()
@@ -359,17 +359,17 @@ Public Class frmMain
             DTbl.AcceptChanges()
             ' With the first row loaded, a second row is loaded after it.
             If DTbl.Rows.Count > 0 Then
-                BSIDNum = 2
+                IDNum = 2
+                ClecIDNum = 1
+                IlecIDNum = 1
                 ResaleNum = 1
-                UNEPNum = 1
-                TaskOrderNum = 1
-                UNEDibNum = 0
-                TaskNum = 5
+                UNEPNum = 0
+                TaskOrderNum = 5
                 RTask = "AddBSDABResaleOCCInfo"
                 RDesc = "Add All Other Charges And Credits"
                 ' The Integers are turned into strings here. The table converts them back to each
                 ' column's type when the row is loaded.
-                Dim array() As String = {BSIDNum, ResaleNum, UNEPNum, TaskOrderNum, UNEDibNum, TaskNum, RTask, RDesc}
+                Dim array() As String = {IDNum, ClecIDNum, IlecIDNum, ResaleNum, UNEPNum, TaskOrderNum, RTask, RDesc}
                 DTbl.BeginLoadData()
                 ' True accepts the new row at once, so it is Unchanged rather than Added.
                 DRow = DTbl.LoadDataRow(array, True)
