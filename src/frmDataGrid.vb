@@ -664,7 +664,7 @@ Public Class frmDataGrid
         Dim blnCheckBoxSelected As Boolean
         Dim strColumnClicked As String
 
-        Dim intColumnClicked As Integer
+        Dim intRowClicked As Integer
         Dim objValue As Object = Nothing
 
         'Nothing to inspect until the grid is bound
@@ -673,23 +673,23 @@ Public Class frmDataGrid
         ' Determine the underlying DataSource of the DataGrid
         If DataGrid1.DataSource.GetType().Name = "DataTable" Then
 
-            intColumnClicked = CGrid.GetClickedCellAndRow(CType(DataGrid1.DataSource, DataTable), Me.DataGrid1, strColumnClicked, objValue, False)
+            intRowClicked = CGrid.GetClickedCellAndRow(CType(DataGrid1.DataSource, DataTable), Me.DataGrid1, strColumnClicked, objValue, False)
 
-            If intColumnClicked > -1 Then
+            If intRowClicked > -1 Then
                 'If ID field is selected
                 If strColumnClicked.ToUpper = "ID" Then
 
                     'See if any checkBox columns were clicked, if so then find the row that was clicked and set or unset all checkboxes in that row
-                    intColumnClicked = CGrid.SelectCheckBoxRow(CType(DataGrid1.DataSource, DataTable), Me.DataGrid1, e, "ID", blnCheckBoxSelected, 0, True)
+                    intRowClicked = CGrid.SelectCheckBoxRow(CType(DataGrid1.DataSource, DataTable), Me.DataGrid1, e, "ID", blnCheckBoxSelected, 0, True)
 
                     ' For the ID column the label shows the True/False result instead of the cell
                     ' value.
                     objValue = blnCheckBoxSelected
                 End If
 
-                If intColumnClicked > -1 Then
+                If intRowClicked > -1 Then
                     lblCellClicked.Text = strColumnClicked
-                    lblRowClicked.Text = intColumnClicked.ToString
+                    lblRowClicked.Text = intRowClicked.ToString
                     ' When no value comes back, lblValue keeps its previous text.
                     If Not objValue Is Nothing Then lblValue.Text = objValue.ToString
                 End If
@@ -697,23 +697,23 @@ Public Class frmDataGrid
 
         ElseIf DataGrid1.DataSource.GetType().Name = "DataView" Then
 
-            intColumnClicked = CGrid.GetClickedCellAndRow(CType(DataGrid1.DataSource, DataView), Me.DataGrid1, strColumnClicked, objValue, False)
+            intRowClicked = CGrid.GetClickedCellAndRow(CType(DataGrid1.DataSource, DataView), Me.DataGrid1, strColumnClicked, objValue, False)
 
-            If intColumnClicked > -1 Then
+            If intRowClicked > -1 Then
                 'If ID field is selected
                 If strColumnClicked.ToUpper = "ID" Then
 
                     'See if any checkBox columns were clicked, if so then find the row that was clicked and set or unset all checkboxes in that row
-                    intColumnClicked = CGrid.SelectCheckBoxRow(CType(DataGrid1.DataSource, DataView), Me.DataGrid1, e, "ID", blnCheckBoxSelected, 0, True)
+                    intRowClicked = CGrid.SelectCheckBoxRow(CType(DataGrid1.DataSource, DataView), Me.DataGrid1, e, "ID", blnCheckBoxSelected, 0, True)
 
                     ' For the ID column the label shows the True/False result instead of the cell
                     ' value.
                     objValue = blnCheckBoxSelected
                 End If
 
-                If intColumnClicked > -1 Then
+                If intRowClicked > -1 Then
                     lblCellClicked.Text = strColumnClicked
-                    lblRowClicked.Text = intColumnClicked.ToString
+                    lblRowClicked.Text = intRowClicked.ToString
                     ' When no value comes back, lblValue keeps its previous text.
                     If Not objValue Is Nothing Then lblValue.Text = objValue.ToString
                 End If
@@ -939,20 +939,20 @@ Public Class frmDataGrid
 
         'Now create the grid columns
 
-        Dim DS As New DataView(DTbl, "", "ID", DataViewRowState.CurrentRows)
+        Dim DVw As New DataView(DTbl, "", "ID", DataViewRowState.CurrentRows)
         ' Prevents the grid from offering an append row on the view.
-        DS.AllowNew = False
+        DVw.AllowNew = False
         cmdPrev.Enabled = False
         cmdFirst.Enabled = False
         ' The manager is bound to the view, so navigation moves through view positions.
-        CMgr = CType(Me.BindingContext.Item(DS), System.Windows.Forms.CurrencyManager)
-        AddHandler DS.ListChanged, New ListChangedEventHandler(AddressOf DVw_OnListChanged)
+        CMgr = CType(Me.BindingContext.Item(DVw), System.Windows.Forms.CurrencyManager)
+        AddHandler DVw.ListChanged, New ListChangedEventHandler(AddressOf DVw_OnListChanged)
 
         'Step 1: First we create a new table style
         Dim objTableStyle As DataGridTableStyle
 
         CGrid.ClearTableStyles(DataGrid1)
-        objTableStyle = CGrid.GetTableStyle(DS)
+        objTableStyle = CGrid.GetTableStyle(DVw)
 
         'Step 2: Next we create grid column objects. This is done by creating a grid column object of a particular type. In this case
         'textbox style object. We set mapping name which links the column object to the right column in the underlying table source
@@ -1025,11 +1025,11 @@ Public Class frmDataGrid
         objTableStyle.AlternatingBackColor = Color.LightGoldenrodYellow
 
         'Step 3: Set to Grid
-        CGrid.SetGridStyle(DataGrid1, DS, objTableStyle)
+        CGrid.SetGridStyle(DataGrid1, DVw, objTableStyle)
 
 
         'Step 4: Autosize columns to not exceed 200
-        DataGridApplyAutomaticWidths(Me.DataGrid1, objTableStyle, DS.Table.Rows.Count, 200)
+        DataGridApplyAutomaticWidths(Me.DataGrid1, objTableStyle, DVw.Table.Rows.Count, 200)
     End Sub
 
     Private Sub cmdDeleteRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteRow.Click
