@@ -9,14 +9,11 @@ Module Tables
 
 #Region " Module Wide Variables "
 
-    Private AppPath As New StringBuilder
-
     ''' <summary>
     ''' Resolves to the executable's folder plus a backslash plus DatabaseHub.db. For example, an
-    ''' executable at C:\App\Hub.exe gives C:\App\DatabaseHub.db. The empty second format argument
-    ''' adds nothing after the backslash.
+    ''' executable at C:\App\Hub.exe gives C:\App\DatabaseHub.db.
     ''' </summary>
-    Private DBName As String = AppPath.Append(String.Format("{0}\{1}", (Path.GetDirectoryName(Application.ExecutablePath)), "")).ToString + "DatabaseHub.db"
+    Private DBName As String = Path.GetDirectoryName(Application.ExecutablePath) & "\DatabaseHub.db"
     ''' <summary>
     ''' Every method reassigns, opens and closes this one connection, command and reader. Calls must
     ''' not overlap or nest.
