@@ -44,9 +44,7 @@ Module Tables
 
         Dim ThisSub As String = "CreateTableMemoryObjectNoPK"
         Dim dcol As Data.DataColumn
-        ' Typed as Object, so the member calls below bind at run time. The return converts it back
-        ' to DataTable.
-        Dim tmpDataTable As Object = New DataTable("BillTasks")
+        Dim tmpDataTable As New DataTable("BillTasks")
 
         Try
             ' Set the default values for each column
@@ -107,7 +105,7 @@ Module Tables
             Throw New JCException
         Finally
             dcol.Dispose()
-            tmpDataTable.dispose()
+            tmpDataTable.Dispose()
         End Try
 
     End Function
@@ -123,7 +121,7 @@ Module Tables
 
         Dim ThisSub As String = "CreateTableMemoryObjectPK"
         Dim dcol As Data.DataColumn
-        Dim tmpDataTable As Object = New DataTable("BillTasks")
+        Dim tmpDataTable As New DataTable("BillTasks")
 
         Try
             ' Set the default values for each column
@@ -187,7 +185,7 @@ Module Tables
             Throw New JCException
         Finally
             dcol.Dispose()
-            tmpDataTable.dispose()
+            tmpDataTable.Dispose()
         End Try
 
     End Function
