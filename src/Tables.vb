@@ -458,7 +458,7 @@ Module Tables
             ' The eight placeholders are filled by position, in the same column order as each
             ' 8-entry group of billtaskrows.
             cmd.CommandText = "INSERT INTO BillTasks (ID, clecID, ilecID, Resale, UNEP, TaskOrder, Task, Descr) VALUES (?, ?, ?, ?, ?, ?, ?, ?)"
-            ' Called again at 445 after the CommandText changes, so the parameters follow the
+            ' Called again below after the CommandText changes, so the parameters follow the
             ' current placeholders.
             cmd.CreateAndAddUnnamedParameters()
 
