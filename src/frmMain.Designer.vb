@@ -30,7 +30,7 @@ Partial Class frmMain
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents cmdDSFromSQL As System.Windows.Forms.Button
     Friend WithEvents cmdCreateDTFromSQL As System.Windows.Forms.Button
-    Friend WithEvents cmdDataDrids As System.Windows.Forms.Button
+    Friend WithEvents cmdDataGrids As System.Windows.Forms.Button
     Friend WithEvents lblStatus As System.Windows.Forms.Label
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -53,7 +53,7 @@ Partial Class frmMain
         Me.Label3 = New System.Windows.Forms.Label
         Me.cmdDSFromSQL = New System.Windows.Forms.Button
         Me.cmdCreateDTFromSQL = New System.Windows.Forms.Button
-        Me.cmdDataDrids = New System.Windows.Forms.Button
+        Me.cmdDataGrids = New System.Windows.Forms.Button
         Me.lblStatus = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
@@ -190,14 +190,14 @@ Partial Class frmMain
         Me.cmdCreateDTFromSQL.TabIndex = 19
         Me.cmdCreateDTFromSQL.Text = "Create Data Table With SQL"
         '
-        'cmdDataDrids
+        'cmdDataGrids
         '
-        Me.cmdDataDrids.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.cmdDataDrids.Location = New System.Drawing.Point(280, 240)
-        Me.cmdDataDrids.Name = "cmdDataDrids"
-        Me.cmdDataDrids.Size = New System.Drawing.Size(132, 20)
-        Me.cmdDataDrids.TabIndex = 20
-        Me.cmdDataDrids.Text = "Data Grids"
+        Me.cmdDataGrids.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdDataGrids.Location = New System.Drawing.Point(280, 240)
+        Me.cmdDataGrids.Name = "cmdDataGrids"
+        Me.cmdDataGrids.Size = New System.Drawing.Size(132, 20)
+        Me.cmdDataGrids.TabIndex = 20
+        Me.cmdDataGrids.Text = "Data Grids"
         '
         'lblStatus
         '
@@ -211,7 +211,7 @@ Partial Class frmMain
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(464, 381)
         Me.Controls.Add(Me.lblStatus)
-        Me.Controls.Add(Me.cmdDataDrids)
+        Me.Controls.Add(Me.cmdDataGrids)
         Me.Controls.Add(Me.cmdCreateDTFromSQL)
         Me.Controls.Add(Me.cmdDSFromSQL)
         Me.Controls.Add(Me.Label3)

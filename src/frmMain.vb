@@ -602,7 +602,7 @@ Public Class frmMain
     End Sub
 
     'Displays the information using Data Grids.
-    Private Sub cmdDataDrids_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDataDrids.Click
+    Private Sub cmdDataGrids_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDataGrids.Click
         Try
             Dim DataGridForm As New frmDataGrid
             ' ShowDialog blocks until the grid form closes. A form shown modally is not disposed

@@ -123,7 +123,7 @@ Public Class MainWindowTests
         Dim windows As Reflection.FieldInfo = GetType(ModuleMain).GetField("_NbrForms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         Dim before As Integer = CInt(windows.GetValue(Nothing))
         Dim shown As List(Of String) = Nothing
-        Dialogs.OnNewThread(Sub() shown = Click(Function(main) main.cmdDataDrids))
+        Dialogs.OnNewThread(Sub() shown = Click(Function(main) main.cmdDataGrids))
         Assert.Equal({"frmDataGrid"}, shown.Select(Function(text) text.Substring(text.IndexOf("|") + 1)).ToArray())
         ' Each window counted itself out once: the program ends only when its last one closes.
         Assert.Equal(before, CInt(windows.GetValue(Nothing)))
