@@ -1,6 +1,5 @@
 Imports Exceptions
 Imports Finisar.SQLite
-Imports System.Text
 Imports System.IO
 Imports System.Xml.XPath
 Imports DataGrid_DataSet_DataTable.ExceptionHandler
